@@ -1,0 +1,14 @@
+Public Class frmSplash
+
+    ''' <summary>
+    ''' Spins until Timer moves past two seconds, blocking the form meanwhile.
+    ''' </summary>
+    Private Sub frmSplash_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
+        Dim 開始時間 As Single
+        開始時間 = Timer
+
+        Do
+
+        Loop Until Timer - 開始時間 > 2
+    End Sub
+End Class
