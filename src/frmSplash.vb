@@ -5,10 +5,10 @@ Public Class frmSplash
     ''' </summary>
     Private Sub frmSplash_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
         Dim 開始時間 As Single
-        開始時間 = Timer
+        開始時間 = DateAndTime.Timer
 
         Do
 
-        Loop Until Timer - 開始時間 > 2
+        Loop Until DateAndTime.Timer - 開始時間 > 2
     End Sub
 End Class
