@@ -1,0 +1,74 @@
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Test helpers: answers the modal dialogs an action opens, and starts the main window behind
+''' the licence check.
+''' </summary>
+Friend Module Dialogs
+
+    ''' <summary>
+    ''' Runs act; each modal form that opens meanwhile is handed, in order, to the next answer
+    ''' (one past the last is cancelled). Returns the titles of the dialogs, in order.
+    ''' </summary>
+    Function Answering(ByVal act As Action, ByVal ParamArray answers() As Action(Of Form)) As List(Of String)
+        Dim titles As New List(Of String)
+        Dim seen As New HashSet(Of Form)(Application.OpenForms.Cast(Of Form)())
+        Dim tmr As New Timer With {.Interval = 50}
+        AddHandler tmr.Tick, Sub()
+                                 For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                     If f.Modal AndAlso f.Visible AndAlso seen.Add(f) Then
+                                         titles.Add(f.Text)
+                                         Dim answer As Action(Of Form) = AddressOf Cancel
+                                         If titles.Count <= answers.Length Then answer = answers(titles.Count - 1)
+                                         f.BeginInvoke(answer, f)
+                                     End If
+                                 Next
+                             End Sub
+        tmr.Start()
+        Try
+            act()
+        Finally
+            tmr.Dispose()
+        End Try
+        Return titles
+    End Function
+
+    Sub Yes(ByVal f As Form)
+        f.DialogResult = DialogResult.Yes
+    End Sub
+
+    Sub No(ByVal f As Form)
+        f.DialogResult = DialogResult.No
+    End Sub
+
+    Sub Ok(ByVal f As Form)
+        f.DialogResult = DialogResult.OK
+    End Sub
+
+    Sub Cancel(ByVal f As Form)
+        f.DialogResult = DialogResult.Cancel
+    End Sub
+
+    Function AllControls(ByVal c As Control) As IEnumerable(Of Control)
+        Return c.Controls.Cast(Of Control)().SelectMany(Function(k) {k}.Concat(AllControls(k)))
+    End Function
+
+    ''' <summary>
+    ''' Creates frmMain and shows it with its Load handler removed, so the licence check never
+    ''' runs; then sets up what Load sets up behind the check and the tests use: the text panel at
+    ''' index 0, the start font and mode 9.
+    ''' </summary>
+    Function NewMain() As frmMain
+        Dim m As New frmMain
+        RemoveHandler m.Load, CType([Delegate].CreateDelegate(GetType(EventHandler), m, "frmMain_Load"), EventHandler)
+        m.StatusBar1.Panels.Add(New TextPanel)
+        fontFont = m.TreeView1.Font
+        fontColor = m.TreeView1.ForeColor
+        intSubFormCnt = -1
+        intSubFormActiveCnt = 0
+        intMode = DISCONNECTED
+        m.Show()
+        Return m
+    End Function
+
+End Module
