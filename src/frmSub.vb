@@ -60,6 +60,12 @@ Public Class frmSub
 
     End Sub
 
+    Private Sub RichTextBox1_DockChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles RichTextBox1.DockChanged
+        ' Docked back to the top after Fill, the editor takes the designer's height again (Mono
+        ' would keep the height Fill gave it and squeeze the result pane out of sight).
+        If RichTextBox1.Dock = System.Windows.Forms.DockStyle.Top Then RichTextBox1.Height = 192
+    End Sub
+
     Private Sub RichTextBox1_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles RichTextBox1.MouseDown
         If e.Button = System.Windows.Forms.MouseButtons.Right Then
             RichTextBox1.ContextMenu = Me.ContextMenu1
@@ -305,6 +311,8 @@ Public Class frmSub
                 ' pass.
                 strPara = strNext
                 SQL_Go(strBuf, byRet)
+                ' Lets a click on 中止 reach MenuItem21_Click before the next statement.
+                Application.DoEvents()
             Loop While Len(strNext) > 0
 
             Select Case byRet
