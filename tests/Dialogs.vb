@@ -72,3 +72,26 @@ Friend Module Dialogs
     End Function
 
 End Module
+
+''' <summary>
+''' The program reads its files from Application.StartupPath, which under the test host is the
+''' host's folder: this copies the named build-output files there and removes the copies again.
+''' </summary>
+Friend Class BesideTestHost
+    Implements IDisposable
+
+    Private ReadOnly copies As New List(Of String)
+
+    Sub New(ByVal ParamArray names() As String)
+        For Each name In names
+            Dim target As String = IO.Path.Combine(Application.StartupPath, name)
+            If IO.File.Exists(target) Then Continue For
+            IO.File.Copy(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, name), target)
+            copies.Add(target)
+        Next
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        copies.ForEach(AddressOf IO.File.Delete)
+    End Sub
+End Class
