@@ -48,12 +48,7 @@ Public Class DialogTests
                           Sub(f)
                               frm.cmdFont.PerformClick()
                               If accept Then frm.cmdOK.PerformClick() Else frm.cmdCancel.PerformClick()
-                          End Sub,
-                          Sub(fontDlg)
-                              fontDlg.Controls.OfType(Of ListBox)().First(Function(l) l.Items.Contains("12")).SelectedItem = "12"
-                              AllControls(fontDlg).OfType(Of ComboBox)().Last().SelectedIndex = 3
-                              fontDlg.Controls.OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()
-                          End Sub)
+                          End Sub, AddressOf ChooseFont)
             End Using
             If accept Then
                 Assert.Equal(12, fontFont.Size)

@@ -49,6 +49,25 @@ Friend Module Dialogs
         f.DialogResult = DialogResult.Cancel
     End Sub
 
+    ''' <summary>
+    ''' Answers a file dialog with path: types it as the file name and presses Open or Save.
+    ''' </summary>
+    Function FileAnswer(ByVal path As String) As Action(Of Form)
+        Return Sub(f)
+                   f.Controls.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = path
+                   CType(f.AcceptButton, Button).PerformClick()
+               End Sub
+    End Function
+
+    ''' <summary>
+    ''' Answers the font dialog: size 12 and the fourth colour, then OK.
+    ''' </summary>
+    Sub ChooseFont(ByVal fontDlg As Form)
+        fontDlg.Controls.OfType(Of ListBox)().First(Function(l) l.Items.Contains("12")).SelectedItem = "12"
+        AllControls(fontDlg).OfType(Of ComboBox)().Last().SelectedIndex = 3
+        fontDlg.Controls.OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()
+    End Sub
+
     Function AllControls(ByVal c As Control) As IEnumerable(Of Control)
         Return c.Controls.Cast(Of Control)().SelectMany(Function(k) {k}.Concat(AllControls(k)))
     End Function
