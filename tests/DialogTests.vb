@@ -3,38 +3,43 @@
 ''' </summary>
 Public Class DialogTests
 
+    Private ReadOnly existing As String = IO.Path.GetTempFileName()
+
+    ''' <summary>
+    ''' Presses 接続 on an existing database file with setup applied; expects the message titled
+    ''' expected and no connection.
+    ''' </summary>
+    Private Sub ConnectFails(ByVal setup As Action(Of frmConnect), ByVal expected As String)
+        intMode = DISCONNECTED
+        Using frm As New frmConnect
+            Dim result As DialogResult
+            Dim titles = Answering(Sub() result = frm.ShowDialog(),
+                                   Sub(f)
+                                       frm.txtDataBase.Text = existing
+                                       setup(frm)
+                                       frm.cmdConnect.PerformClick()
+                                       frm.cmdCancel.PerformClick()
+                                   End Sub, AddressOf Ok)
+            Assert.Equal({"データベース接続", expected}, titles)
+            Assert.Equal(DialogResult.Cancel, result)
+            Assert.Equal(DISCONNECTED, intMode)
+        End Using
+    End Sub
+
     <Fact>
     Public Sub Connect_reports_each_input_error_and_does_not_connect()
-        Dim existing As String = IO.Path.GetTempFileName()
-        Dim cases As New List(Of Tuple(Of Action(Of frmConnect), String)) From {
-            Tuple.Create(Of Action(Of frmConnect), String)(Sub(c) c.txtDataBase.Text = "", "入力ｴﾗｰ 002"),
-            Tuple.Create(Of Action(Of frmConnect), String)(Sub(c) c.txtDataBase.Text = existing & ".none", "入力ｴﾗｰ 001"),
-            Tuple.Create(Of Action(Of frmConnect), String)(Sub(c) c.chkPassWord.Checked = True, "入力ｴﾗｰ 003"),
-            Tuple.Create(Of Action(Of frmConnect), String)(Sub(c) c.chkWorkGroup.Checked = True, "入力ｴﾗｰ 004"),
-            Tuple.Create(Of Action(Of frmConnect), String)(Sub(c)
-                                                              c.chkWorkGroup.Checked = True
-                                                              c.txtWorkGroup.Text = existing & ".none"
-                                                          End Sub, "入力ｴﾗｰ 001"),
-            Tuple.Create(Of Action(Of frmConnect), String)(Sub(c)
-                                                              c.chkWorkGroup.Checked = True
-                                                              c.txtWorkGroup.Text = existing
-                                                          End Sub, "入力ｴﾗｰ 005")}
-        For Each item In cases
-            intMode = DISCONNECTED
-            Using frm As New frmConnect
-                Dim result As DialogResult
-                Dim titles = Answering(Sub() result = frm.ShowDialog(),
-                                       Sub(f)
-                                           frm.txtDataBase.Text = existing
-                                           item.Item1.Invoke(frm)
-                                           frm.cmdConnect.PerformClick()
-                                           frm.cmdCancel.PerformClick()
-                                       End Sub, AddressOf Ok)
-                Assert.Equal({"データベース接続", item.Item2}, titles)
-                Assert.Equal(DialogResult.Cancel, result)
-                Assert.Equal(DISCONNECTED, intMode)
-            End Using
-        Next
+        ConnectFails(Sub(c) c.txtDataBase.Text = "", "入力ｴﾗｰ 002")
+        ConnectFails(Sub(c) c.txtDataBase.Text = existing & ".none", "入力ｴﾗｰ 001")
+        ConnectFails(Sub(c) c.chkPassWord.Checked = True, "入力ｴﾗｰ 003")
+        ConnectFails(Sub(c) c.chkWorkGroup.Checked = True, "入力ｴﾗｰ 004")
+        ConnectFails(Sub(c)
+                         c.chkWorkGroup.Checked = True
+                         c.txtWorkGroup.Text = existing & ".none"
+                     End Sub, "入力ｴﾗｰ 001")
+        ConnectFails(Sub(c)
+                         c.chkWorkGroup.Checked = True
+                         c.txtWorkGroup.Text = existing
+                     End Sub, "入力ｴﾗｰ 005")
     End Sub
 
     <Fact>
