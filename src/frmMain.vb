@@ -550,6 +550,26 @@ Public Class frmMain
                 ToolBarButton18.Enabled = False       'やり直し
         End Select
 
+        ' Mono builds a query window's merged menu once, from copies of these items, and the copies
+        ' keep the Enabled of that moment; on Windows the merged items share it with these.
+        For Each child As Form In Me.MdiChildren
+            MergedEnabled(Me.Menu.MenuItems, child.MergedMenu.MenuItems)
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Gives each merged item the Enabled of the item with the same Text and MergeOrder, through
+    ''' the submenus.
+    ''' </summary>
+    Private Sub MergedEnabled(ByVal items As Menu.MenuItemCollection, ByVal merged As Menu.MenuItemCollection)
+        For Each item As MenuItem In items
+            For Each copy As MenuItem In merged
+                If copy.Text = item.Text AndAlso copy.MergeOrder = item.MergeOrder Then
+                    copy.Enabled = item.Enabled
+                    MergedEnabled(item.MenuItems, copy.MenuItems)
+                End If
+            Next
+        Next
     End Sub
 
     Private Sub frmMain_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize

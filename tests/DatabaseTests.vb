@@ -131,18 +131,26 @@ Public Class DatabaseTests
         Assert.Equal("1件を正常に処理しました。" & vbCrLf & vbCrLf & "中止しました。" & vbCrLf, Messages(query))
     End Sub
 
+    ''' <summary>
+    ''' The items of ｺﾏﾝﾄﾞ > ﾄﾗﾝｻﾞｸｼｮﾝ in the active query window's merged menu, the one the user sees.
+    ''' </summary>
+    Private Function Transaction() As MenuItem()
+        Dim command As MenuItem = main.ActiveMdiChild.MergedMenu.MenuItems.Cast(Of MenuItem)().First(Function(m) m.Text = "ｺﾏﾝﾄﾞ(&C)")
+        Return command.MenuItems.Cast(Of MenuItem)().First(Function(m) m.Text = "ﾄﾗﾝｻﾞｸｼｮﾝ(&T)").MenuItems.Cast(Of MenuItem)().ToArray()
+    End Function
+
     <Fact>
     Public Sub Rollback_undoes_and_commit_keeps_what_ran_in_the_transaction()
         Execute("CREATE TABLE t(a int)")
         Connect(dbFile)
         For Each commit In {False, True}
-            main.MenuItem31.PerformClick()
+            Transaction()(0).PerformClick()
             Assert.Equal(CONNECTED_TRAN, intMode)
-            Assert.Equal({False, True, True}, {main.MenuItem31.Enabled, main.MenuItem32.Enabled, main.MenuItem33.Enabled})
+            Assert.Equal({False, True, True}, Transaction().Select(Function(m) m.Enabled))
             Run("INSERT INTO t VALUES(1)")
-            If commit Then main.MenuItem32.PerformClick() Else main.MenuItem33.PerformClick()
+            Transaction()(If(commit, 1, 2)).PerformClick()
             Assert.Equal(CONNECTED_NONTRAN, intMode)
-            Assert.Equal({True, False, False}, {main.MenuItem31.Enabled, main.MenuItem32.Enabled, main.MenuItem33.Enabled})
+            Assert.Equal({True, False, False}, Transaction().Select(Function(m) m.Enabled))
             Dim rows As DataTable = Run("SELECT * FROM t").DataGrid1.DataSource
             Assert.Equal(If(commit, 1, 0), rows.Rows.Count)
         Next
