@@ -410,7 +410,6 @@ Public Class frmSub
         DataGrid1.ForeColor = fontColor
 
         AddHandler RichTextBox1.DragEnter, AddressOf RichTextBox1_DragEnter
-        AddHandler RichTextBox1.DragDrop, AddressOf RichTextBox1_DragDrop
 
 
     End Sub
@@ -501,6 +500,9 @@ Public Class frmSub
                     ' ContextMenu3 offers the templates for this item. The next right mouse-down
                     ' puts ContextMenu1 back.
                     RichTextBox1.ContextMenu = Me.ContextMenu3
+                    ' Shown at the drop point: under Mono the drag takes the right button's release,
+                    ' and no context menu follows it.
+                    RichTextBox1.ContextMenu.Show(RichTextBox1, RichTextBox1.PointToClient(New Point(e.X, e.Y)))
                 End If
             End If
 

@@ -128,7 +128,15 @@ Public Class QueryWindowTests
         Assert.Equal("SELECT [Orders].[Id] FROM [Orders];", editor.Text)
 
         editor.Text = "x "
+        ' The shown menu holds the drop in its loop until it is closed (Mono's ContextMenu.Hide is internal).
+        Dim shown As Integer
+        Dim hide = GetType(ContextMenu).GetMethod("Hide", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        AddHandler query.ContextMenu3.Popup, Sub()
+                                                 shown += 1
+                                                 query.BeginInvoke(New Action(Sub() hide.Invoke(query.ContextMenu3, Nothing)))
+                                             End Sub
         Drop(query, New DataObject("R,TABLE,Orders,Id,Name"))
+        Assert.Equal(1, shown)
         Assert.Same(query.ContextMenu3, editor.ContextMenu)
         Assert.False(query.MenuItem30.Enabled)
         Assert.Equal("x ", editor.Text)
@@ -140,6 +148,7 @@ Public Class QueryWindowTests
         Assert.Equal("INSERT INTO [Orders] ([Orders].[Id],[Orders].[Name]) VALUES (?,?);", editor.Text)
 
         Drop(query, New DataObject("R,FIELD,Orders,Id"))
+        Assert.Equal(2, shown)
         Assert.True(query.MenuItem30.Enabled)
         query.MenuItem30.PerformClick()
         Assert.Equal("UPDATE [Orders] SET [Orders].[Id] WHERE ?;", editor.Text)
