@@ -161,7 +161,8 @@ Public Class frmSub
             Console.WriteLine(ofdOpen.FileName)
             Me.RichTextBox1.Text = ""
             Me.strOpenFile = ofdOpen.FileName
-            Me.RichTextBox1.LoadFile(Me.strOpenFile, RichTextBoxStreamType.PlainText)
+            ' .sql files are CP932, as "@file" reads them (Mono's LoadFile PlainText reads UTF-8).
+            Me.RichTextBox1.Text = File.ReadAllText(Me.strOpenFile, System.Text.Encoding.GetEncoding(932))
             Me.Text = PathCut(strOpenFile)
         End If
 
@@ -173,8 +174,8 @@ Public Class frmSub
             MenuItem8_Click(sender, e)
             Exit Sub
         End If
-        ' Writes plain text, so no formatting reaches the file.
-        Me.RichTextBox1.SaveFile(Me.strOpenFile, RichTextBoxStreamType.PlainText)
+        ' Writes plain text in CP932, as "@file" reads it (Mono's SaveFile PlainText writes ASCII).
+        File.WriteAllText(Me.strOpenFile, Me.RichTextBox1.Text, System.Text.Encoding.GetEncoding(932))
         intUpDate_flg = UPDATE_FLAG_NONE
 
     End Sub
@@ -195,7 +196,7 @@ Public Class frmSub
         If sfdSave.ShowDialog() = DialogResult.OK Then
             Console.WriteLine(sfdSave.FileName)
             Me.strOpenFile = sfdSave.FileName
-            Me.RichTextBox1.SaveFile(strOpenFile, RichTextBoxStreamType.PlainText)
+            File.WriteAllText(strOpenFile, Me.RichTextBox1.Text, System.Text.Encoding.GetEncoding(932))
             intUpDate_flg = UPDATE_FLAG_NONE
             Me.Text = PathCut(strOpenFile)
         End If
@@ -231,8 +232,9 @@ Public Class frmSub
         Dim idata As IDataObject
         idata = Clipboard.GetDataObject()
 
-        If idata.GetDataPresent(DataFormats.Text) Then
-            Me.RichTextBox1.SelectedText = idata.GetData(DataFormats.Text).ToString
+        ' Mono's Text format is 8-bit and turns Japanese into "?"; UnicodeText keeps it.
+        If idata.GetDataPresent(DataFormats.UnicodeText) Then
+            Me.RichTextBox1.SelectedText = idata.GetData(DataFormats.UnicodeText).ToString
             intUpDate_flg = UPDATE_FLAG
         End If
     End Sub
@@ -399,7 +401,7 @@ Public Class frmSub
         If Len(strOpenFile) > 0 Then
             Me.Text = PathCut(strOpenFile)
             ' A caller can set strOpenFile before the form loads to open that file at start.
-            Me.RichTextBox1.LoadFile(Me.strOpenFile, RichTextBoxStreamType.PlainText)
+            Me.RichTextBox1.Text = File.ReadAllText(Me.strOpenFile, System.Text.Encoding.GetEncoding(932))
         End If
         intSubFormActiveCnt += 1
         RichTextBox1.Font = fontFont
@@ -473,7 +475,7 @@ Public Class frmSub
                 ' ファイル名を取得する
                 strFile = fnames(0)
 
-                RichTextBox1.LoadFile(strFile, RichTextBoxStreamType.PlainText)
+                RichTextBox1.Text = File.ReadAllText(strFile, System.Text.Encoding.GetEncoding(932))
                 Me.Text = strFile
                 ' Set only after the load, so change events raised by loading do not leave the
                 ' form marked as edited.
@@ -680,7 +682,7 @@ Public Class frmSub
             RichTextBox1.Text = ""
             strOpenFile = Value
             ' Opens without the discard confirmation that MenuItem6_Click asks for.
-            RichTextBox1.LoadFile(strOpenFile, RichTextBoxStreamType.PlainText)
+            RichTextBox1.Text = File.ReadAllText(strOpenFile, System.Text.Encoding.GetEncoding(932))
             Text = PathCut(strOpenFile)
         End Set
     End Property

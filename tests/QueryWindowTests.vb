@@ -7,6 +7,7 @@ Public Class QueryWindowTests
     Private ReadOnly main As frmMain = NewMain()
     Private ReadOnly query As frmSub
     Private ReadOnly files As New List(Of String)
+    Private ReadOnly CP932 As Text.Encoding = Text.Encoding.GetEncoding(932)
 
     Public Sub New()
         main.MenuItem5.PerformClick()
@@ -19,11 +20,11 @@ Public Class QueryWindowTests
     End Sub
 
     ''' <summary>
-    ''' A new .sql path in the temporary folder, holding text unless text is Nothing.
+    ''' A new .sql path in the temporary folder, holding text in CP932 unless text is Nothing.
     ''' </summary>
     Private Function SqlFile(Optional ByVal text As String = Nothing) As String
         Dim path As String = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString() & ".sql")
-        If text IsNot Nothing Then IO.File.WriteAllText(path, text)
+        If text IsNot Nothing Then IO.File.WriteAllText(path, text, CP932)
         files.Add(path)
         Return path
     End Function
@@ -40,32 +41,32 @@ Public Class QueryWindowTests
 
     <Fact>
     Public Sub Open_loads_the_file_into_the_window_and_sets_the_title()
-        Dim first As String = SqlFile("SELECT 1"), second As String = SqlFile("SELECT 2"), third As String = SqlFile("SELECT 3")
+        Dim first As String = SqlFile("SELECT '机'"), second As String = SqlFile("SELECT '表'"), third As String = SqlFile("SELECT '列'")
         query.RichTextBox1.Text = "old"
         Assert.Equal({"確認"}, Answering(Sub() query.MenuItem6.PerformClick(), AddressOf No))
         Assert.Equal("old", query.RichTextBox1.Text)
 
         Assert.Equal("確認", Answering(Sub() query.MenuItem6.PerformClick(), AddressOf Yes, FileAnswer(first))(0))
-        Assert.Equal("SELECT 1", query.RichTextBox1.Text)
+        Assert.Equal("SELECT '机'", query.RichTextBox1.Text)
         Assert.EndsWith(IO.Path.GetFileName(first), query.Text)
 
         Answering(Sub() main.MenuItem6.PerformClick(), FileAnswer(second))
         Dim opened As frmSub = main.ActiveMdiChild
         Assert.Equal(2, main.MdiChildren.Length)
-        Assert.Equal("SELECT 2", opened.RichTextBox1.Text)
+        Assert.Equal("SELECT '表'", opened.RichTextBox1.Text)
         Assert.EndsWith(IO.Path.GetFileName(second), opened.Text)
 
         Drop(opened, New DataObject(DataFormats.FileDrop, New String() {third}))
-        Assert.Equal("SELECT 3", opened.RichTextBox1.Text)
+        Assert.Equal("SELECT '列'", opened.RichTextBox1.Text)
         Assert.EndsWith(IO.Path.GetFileName(third), opened.Text)
     End Sub
 
     <Fact>
     Public Sub Save_as_save_and_closing_a_changed_window_that_saves()
         Dim path As String = SqlFile()
-        query.RichTextBox1.Text = "SELECT 1"
+        query.RichTextBox1.Text = "SELECT '机'"
         Answering(Sub() query.MenuItem7.PerformClick(), FileAnswer(path))
-        Assert.Equal("SELECT 1", IO.File.ReadAllText(path))
+        Assert.Equal(CP932.GetBytes("SELECT '机'"), IO.File.ReadAllBytes(path))
         Assert.EndsWith(IO.Path.GetFileName(path), query.Text)
 
         query.RichTextBox1.Text = "SELECT 2"
@@ -81,17 +82,17 @@ Public Class QueryWindowTests
     <Fact>
     Public Sub Edit_menu_and_the_results_panes_menu()
         Dim editor As RichTextBox = query.RichTextBox1
-        editor.Text = "SELECT * FROM t"
-        editor.Select(0, 7)
+        editor.Text = "SELECT '机' FROM t"
+        editor.Select(0, 11)
         query.MenuItem13.PerformClick()
-        Assert.Equal("* FROM t", editor.Text)
+        Assert.Equal("FROM t", editor.Text)
         query.MenuItem4.PerformClick()
-        Assert.Equal("SELECT * FROM t", editor.Text)
+        Assert.Equal("SELECT '机' FROM t", editor.Text)
         query.MenuItem3.PerformClick()
-        Assert.Equal("* FROM t", editor.Text)
+        Assert.Equal("FROM t", editor.Text)
         editor.Select(editor.TextLength, 0)
         query.MenuItem15.PerformClick()
-        Assert.Equal("* FROM tSELECT ", editor.Text)
+        Assert.Equal("FROM tSELECT '机' ", editor.Text)
         query.MenuItem5.PerformClick()
         Assert.Equal(editor.TextLength, editor.SelectionLength)
         query.MenuItem27.PerformClick()
