@@ -20,7 +20,7 @@ Public Class frmSub
     Private Const UPDATE_FLAG As Byte = 1
     ''' <summary>
     ''' Set to UPDATE_FLAG by every text change and cleared only by a successful save or a file
-    ''' drop. Closing asks to save only while it is set.
+    ''' load or drop. Closing asks to save only while it is set.
     ''' </summary>
     Private intUpDate_flg As Byte = UPDATE_FLAG_NONE
 
@@ -36,8 +36,9 @@ Public Class frmSub
     ''' </summary>
     Private strItem As String
     ''' <summary>
-    ''' Reset at the start of every CommandGo, including the nested call for a script file. It is
-    ''' checked only between statements, so a statement already sent runs to its end.
+    ''' Reset at the start of every CommandGo, including the nested call for a script file, and set
+    ''' by an error, so that the run a script file belongs to stops too. It is checked only between
+    ''' statements, so a statement already sent runs to its end.
     ''' </summary>
     Private bStop As Boolean = False
     Sub New()
@@ -164,6 +165,7 @@ Public Class frmSub
             ' .sql files are CP932, as "@file" reads them (Mono's LoadFile PlainText reads UTF-8).
             Me.RichTextBox1.Text = File.ReadAllText(Me.strOpenFile, System.Text.Encoding.GetEncoding(932))
             Me.Text = PathCut(strOpenFile)
+            intUpDate_flg = UPDATE_FLAG_NONE
         End If
 
     End Sub
@@ -334,6 +336,7 @@ Public Class frmSub
             Splitter1.Visible = True
             RichTextBox2.Visible = True
             DataGrid1.Visible = False
+            bStop = True
 
         End Try
 
@@ -402,6 +405,7 @@ Public Class frmSub
             Me.Text = PathCut(strOpenFile)
             ' A caller can set strOpenFile before the form loads to open that file at start.
             Me.RichTextBox1.Text = File.ReadAllText(Me.strOpenFile, System.Text.Encoding.GetEncoding(932))
+            intUpDate_flg = UPDATE_FLAG_NONE
         End If
         intSubFormActiveCnt += 1
         RichTextBox1.Font = fontFont
@@ -476,6 +480,7 @@ Public Class frmSub
                 strFile = fnames(0)
 
                 RichTextBox1.Text = File.ReadAllText(strFile, System.Text.Encoding.GetEncoding(932))
+                Me.strOpenFile = strFile
                 Me.Text = strFile
                 ' Set only after the load, so change events raised by loading do not leave the
                 ' form marked as edited.
@@ -518,7 +523,7 @@ Public Class frmSub
 
     ''' <summary>
     ''' Only lines whose first two characters are "--" are dropped, so indented or trailing "--"
-    ''' comments stay. The kept lines are joined without adding any separator.
+    ''' comments stay. The kept lines are joined by line breaks, and the result is trimmed.
     ''' </summary>
     Public Function ComCut(ByRef strPara As String) As String
         Dim i As Integer
@@ -529,7 +534,7 @@ Public Class frmSub
         temp = Split(strPara, Chr(10))
         For i = 0 To temp.Length - 1
             If Microsoft.VisualBasic.Left(temp(i), 2) <> "--" Then
-                Buf = Buf & temp(i)
+                Buf = Buf & temp(i) & Chr(10)
             End If
         Next
 
@@ -546,7 +551,7 @@ Public Class frmSub
             End If
         Loop While intPos1 > 0
 
-        Return Buf
+        Return Buf.Trim()
     End Function
     '処理単位にわける
     ' SQL_SELECT 'SELECTの場合
@@ -555,8 +560,9 @@ Public Class frmSub
     Public Function SplitSQL(ByRef strSrc As String, ByRef strDes As String, ByRef strBuf As String) As Byte
         Dim intPos As Integer
 
-        ' "@" must be the very first character of the remaining text. A space after the previous
-        ' ";" makes the segment plain SQL.
+        ' "@" must be the first character of the remaining text, after the spaces and line breaks
+        ' that follow the previous ";".
+        strSrc = strSrc.TrimStart()
         If Mid(strSrc, 1, 1) = "@" Then
             intPos = InStr(2, strSrc, "@")
             If intPos = 0 Then
@@ -564,7 +570,7 @@ Public Class frmSub
                 strBuf = Mid(strSrc, 2)
             Else
                 strDes = Mid(strSrc, intPos)
-                strBuf = Mid(strSrc, 2, intPos - 2)
+                strBuf = Mid(strSrc, 2, intPos - 2).Trim()
             End If
             Return SQL_SCRIPT
         End If
@@ -578,8 +584,7 @@ Public Class frmSub
             strDes = Mid(strSrc, intPos + 1)
             strBuf = Microsoft.VisualBasic.Left(strSrc, intPos - 1)
         End If
-        ' Only a segment starting exactly with SELECT, in any case, goes to the grid. A leading
-        ' space makes it SQL_NOT_SELECT.
+        ' Only a segment starting with SELECT, in any case, goes to the grid.
         If StrConv(Microsoft.VisualBasic.Left(strBuf, 6), VbStrConv.UpperCase) = "SELECT" Then
             Return SQL_SELECT
         End If
@@ -684,6 +689,7 @@ Public Class frmSub
             ' Opens without the discard confirmation that MenuItem6_Click asks for.
             RichTextBox1.Text = File.ReadAllText(strOpenFile, System.Text.Encoding.GetEncoding(932))
             Text = PathCut(strOpenFile)
+            intUpDate_flg = UPDATE_FLAG_NONE
         End Set
     End Property
 

@@ -100,6 +100,10 @@ Public Class DatabaseTests
         Assert.True(query.DataGrid1.Visible)
         Assert.Equal(192, query.RichTextBox1.Height)
         Assert.Equal(query.ClientSize.Height - 192 - query.Splitter1.Height, query.DataGrid1.Height)
+
+        query.RichTextBox2.Clear()
+        Run("INSERT INTO t" & vbLf & "VALUES(3,'z');" & vbLf & "SELECT a" & vbLf & "FROM t;" & vbLf)
+        Assert.Equal("1件を正常に処理しました。" & vbCrLf & vbCrLf & "3レコードを検索しました。" & vbCrLf & vbCrLf, Messages(query))
     End Sub
 
     <Fact>
@@ -119,6 +123,15 @@ Public Class DatabaseTests
         Assert.Contains("missing", Messages(query))
         Assert.True(query.RichTextBox2.Visible)
         Assert.False(query.DataGrid1.Visible)
+
+        ' Script files on their own lines run in turn, and an error in one stops those after it.
+        Dim failing As String = IO.Path.GetTempFileName(), creating As String = IO.Path.GetTempFileName()
+        IO.File.WriteAllText(failing, "SELECT * FROM missing;")
+        IO.File.WriteAllText(creating, "CREATE TABLE e(x int);")
+        query.RichTextBox2.Clear()
+        Run("@" & creating & vbLf & "@" & failing & vbLf & "@" & creating)
+        Assert.StartsWith("SQL文を正常に処理しました。" & vbCrLf & vbCrLf & "ﾃﾞｰﾀﾍﾞｰｽ処理中にｴﾗｰが発生しました。", Messages(query))
+        Assert.EndsWith(vbCrLf & "中止しました。" & vbCrLf, Messages(query))
     End Sub
 
     <Fact>

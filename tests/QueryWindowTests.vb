@@ -59,6 +59,9 @@ Public Class QueryWindowTests
         Drop(opened, New DataObject(DataFormats.FileDrop, New String() {third}))
         Assert.Equal("SELECT '列'", opened.RichTextBox1.Text)
         Assert.EndsWith(IO.Path.GetFileName(third), opened.Text)
+        ' Save now writes the dropped file, not the one opened before it.
+        Assert.Empty(Answering(Sub() opened.MenuItem7.PerformClick()))
+        Assert.Equal("SELECT '表'", IO.File.ReadAllText(second, CP932))
     End Sub
 
     <Fact>
