@@ -29,9 +29,16 @@ Public Class frmSearch
     Private Sub cmdSearch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSearch.Click
         Dim nRet As Integer
 
+        ' Case is matched only when chkWide is checked.
+        Dim cmpMethod As CompareMethod = IIf(chkWide.Checked, CompareMethod.Binary, CompareMethod.Text)
         ' InStr counts from 1 and starts just past the current selection: start 4 and length 3
-        ' search from character 8.
-        nRet = InStr(txtOwner.SelectionStart + txtOwner.SelectionLength + 1, txtOwner.Text, cboString.Text)
+        ' search from character 8. Upward, InStrRev takes the last match that ends before the
+        ' selection, and there is none before the first character.
+        If optUp.Checked Then
+            If txtOwner.SelectionStart > 0 Then nRet = InStrRev(txtOwner.Text, cboString.Text, txtOwner.SelectionStart, cmpMethod)
+        Else
+            nRet = InStr(txtOwner.SelectionStart + txtOwner.SelectionLength + 1, txtOwner.Text, cboString.Text, cmpMethod)
+        End If
         ' No further match leaves the selection unchanged.
         If nRet = 0 Then
             Exit Sub

@@ -111,11 +111,18 @@ Public Class QueryWindowTests
 
     <Fact>
     Public Sub Find_selects_the_next_occurrence_after_the_selection()
-        query.RichTextBox1.Text = "abc abc abc"
+        query.RichTextBox1.Text = "abc ABC abc"
         query.RichTextBox1.Select(0, 3)
         query.MenuItem17.PerformClick()
         Using search As frmSearch = Application.OpenForms.OfType(Of frmSearch)().Single()
             For Each expected In {4, 8, 8}
+                search.cmdSearch.PerformClick()
+                Assert.Equal({expected, 3}, {query.RichTextBox1.SelectionStart, query.RichTextBox1.SelectionLength})
+            Next
+            ' Upward, matching case: back past "ABC" to the first "abc", and no further.
+            search.optUp.Checked = True
+            search.chkWide.Checked = True
+            For Each expected In {0, 0}
                 search.cmdSearch.PerformClick()
                 Assert.Equal({expected, 3}, {query.RichTextBox1.SelectionStart, query.RichTextBox1.SelectionLength})
             Next
