@@ -180,16 +180,21 @@ Public Class ClassDataBase
 	Public Function DB_GetSchemaTable(ByVal strTABLE As String) As DataTable
 
 		' Brackets allow table names with spaces; the reader is opened only to read the column
-		' metadata.
+		' metadata. Mode 2 reuses the command that BEGINTRANS bound to the transaction, as
+		' DB_ExecuteSQL does, and keeps it for the statements after.
 		Dim strCommand As String = "SELECT * FROM " & "[" & strTABLE & "]"
-		Ole_DB_Cmd = New OleDbCommand(strCommand, Ole_DB_Con)
+		If intMode = 2 Then
+			Ole_DB_Cmd.CommandText = strCommand
+		Else
+			Ole_DB_Cmd = New OleDbCommand(strCommand, Ole_DB_Con)
+		End If
 		Ole_DB_Rdr = Ole_DB_Cmd.ExecuteReader
 
 		DB_GetSchemaTable = Ole_DB_Rdr.GetSchemaTable()
 
 		Ole_DB_Rdr.Close()
 
-		Ole_DB_Cmd.Dispose()
+		If intMode <> 2 Then Ole_DB_Cmd.Dispose()
 
 	End Function
 
@@ -205,8 +210,11 @@ Public Class ClassDataBase
 		Dim objDS As DataSet = New DataSet
 
 		objDA.SelectCommand = New OleDbCommand(strSQL, objConDB)
-		objDA.Fill(objDS)
-		objConDB.Close()
+		Try
+			objDA.Fill(objDS)
+		Finally
+			objConDB.Close()
+		End Try
 
 		DB_GetDataSet = objDS
 

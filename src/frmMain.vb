@@ -574,22 +574,24 @@ Public Class frmMain
 
     Private Sub frmMain_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
         ' The position is recorded on every resize and move, so PutReg at close writes the last
-        ' bounds.
+        ' bounds. A minimized window's bounds lie off the desktop and are not recorded.
+        If Me.WindowState = FormWindowState.Minimized Then Exit Sub
         typFL.posLoc = Me.Location
         typFL.posSize = Me.Size
     End Sub
 
     Private Sub frmMain_Move(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Move
+        If Me.WindowState = FormWindowState.Minimized Then Exit Sub
         typFL.posLoc = Me.Location
         typFL.posSize = Me.Size
     End Sub
 
     ''' <summary>
     ''' With no query window counted as active, mode 4 disables the editing and run buttons but
-    ''' keeps Disconnect and New.
+    ''' keeps Disconnect and New. An open transaction keeps mode 2, so that it can still be ended.
     ''' </summary>
     Private Sub frmMain_MdiChildActivate(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.MdiChildActivate
-        If intSubFormActiveCnt = 0 Then
+        If intSubFormActiveCnt = 0 And intMode <> 2 Then
             intMode = 4
             ModeChange()
         End If
@@ -660,7 +662,7 @@ Public Class frmMain
         Dim node1, node2, node3 As TreeNode
 
         ' Any exception, such as a missing .dat file, stops the loading of every file after it.
-        ' Nodes already added stay in TreeView2.
+        ' Nodes already added stay in TreeView2, and the file being read is closed.
         Try
             RichTextBox1.Clear()
 
@@ -809,6 +811,8 @@ Public Class frmMain
 
             End With
         Catch ex As Exception
+        Finally
+            If Not IsNothing(str) Then str.Close()
         End Try
 
     End Sub

@@ -58,7 +58,8 @@ Module mdlAssistantDB
         ' only when the key exists.
         Try
             Dim RegKey As Microsoft.Win32.RegistryKey
-            RegKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey(REG_KEY, True)
+            ' Opened read-only, which an account without the right to write the machine key may do.
+            RegKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey(REG_KEY, False)
             If Not IsNothing(RegKey) Then 'キーの存在確認
                 ' A value missing under an existing key falls back to its default, giving location
                 ' 164,111 and size 696x511.
@@ -109,7 +110,8 @@ Module mdlAssistantDB
         ' caller's values stay as they were when the key is missing or reading fails.
         Try
             Dim RegKey As Microsoft.Win32.RegistryKey
-            RegKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey(REG_KEY, True)
+            ' Opened read-only, which an account without the right to write the machine key may do.
+            RegKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey(REG_KEY, False)
             If Not IsNothing(RegKey) Then 'キーの存在確認
                 Dim strFname As String = CStr(RegKey.GetValue("FONT NAME", "ＭＳ ゴシック"))
                 Dim sngFsize As Single = CSng(RegKey.GetValue("FONT SIZE", 9))

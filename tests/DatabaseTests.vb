@@ -160,6 +160,7 @@ Public Class DatabaseTests
             Transaction()(0).PerformClick()
             Assert.Equal(CONNECTED_TRAN, intMode)
             Assert.Equal({False, True, True}, Transaction().Select(Function(m) m.Enabled))
+            main.MenuItem8.PerformClick()
             Run("INSERT INTO t VALUES(1)")
             Transaction()(If(commit, 1, 2)).PerformClick()
             Assert.Equal(CONNECTED_NONTRAN, intMode)
@@ -167,6 +168,15 @@ Public Class DatabaseTests
             Dim rows As DataTable = Run("SELECT * FROM t").DataGrid1.DataSource
             Assert.Equal(If(commit, 1, 0), rows.Rows.Count)
         Next
+
+        ' Closing every query window leaves the transaction open, to be ended from a new one.
+        Transaction()(0).PerformClick()
+        Answering(Sub() main.ActiveMdiChild.Close(), AddressOf No)
+        ' Windows raises MdiChildActivate when the last child closes; Mono does not.
+        GetType(Form).GetMethod("OnMdiChildActivate", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(main, {EventArgs.Empty})
+        Assert.Equal({False, True, True}, {main.MenuItem31.Enabled, main.MenuItem32.Enabled, main.MenuItem33.Enabled})
+        main.MenuItem5.PerformClick()
+        Assert.Equal({False, True, True}, Transaction().Select(Function(m) m.Enabled))
     End Sub
 
     <Fact>
