@@ -114,7 +114,7 @@ Public Class ClassDataBase
 
 		Select Case intType
 
-			Case 0	'MS-ACCESS
+			Case TYPE_ACCESS	'MS-ACCESS
 
 				Ole_DB_Con = New OleDbConnection
 
@@ -149,7 +149,7 @@ Public Class ClassDataBase
 					DB_Connect = False
 				End Try
 
-			Case 1	'代表サーバ
+			Case TYPE_MSDE	'代表サーバ
 
 			Case Else	'ERROR
 				' End stops the whole application.
@@ -180,10 +180,10 @@ Public Class ClassDataBase
 	Public Function DB_GetSchemaTable(ByVal strTABLE As String) As DataTable
 
 		' Brackets allow table names with spaces; the reader is opened only to read the column
-		' metadata. Mode 2 reuses the command that BEGINTRANS bound to the transaction, as
+		' metadata. CONNECTED_TRAN reuses the command that BEGINTRANS bound to the transaction, as
 		' DB_ExecuteSQL does, and keeps it for the statements after.
 		Dim strCommand As String = "SELECT * FROM " & "[" & strTABLE & "]"
-		If intMode = 2 Then
+		If intMode = CONNECTED_TRAN Then
 			Ole_DB_Cmd.CommandText = strCommand
 		Else
 			Ole_DB_Cmd = New OleDbCommand(strCommand, Ole_DB_Con)
@@ -194,7 +194,7 @@ Public Class ClassDataBase
 
 		Ole_DB_Rdr.Close()
 
-		If intMode <> 2 Then Ole_DB_Cmd.Dispose()
+		If intMode <> CONNECTED_TRAN Then Ole_DB_Cmd.Dispose()
 
 	End Function
 
@@ -222,11 +222,11 @@ Public Class ClassDataBase
 
 	Public Function DB_ExecuteSQL(ByVal strSQL As String) As String
 
-		' Mode 2 reuses the command that BEGINTRANS bound to the transaction; any other mode
-		' returns Nothing.
-		If intMode = 1 Then
+		' CONNECTED_TRAN reuses the command that BEGINTRANS bound to the transaction; any mode other
+		' than CONNECTED_NONTRAN returns Nothing.
+		If intMode = CONNECTED_NONTRAN Then
 			Ole_DB_Cmd = New OleDbCommand(strSQL, Ole_DB_Con)
-		ElseIf intMode = 2 Then
+		ElseIf intMode = CONNECTED_TRAN Then
 			Ole_DB_Cmd.CommandText = strSQL
 		Else
 			Exit Function
@@ -247,7 +247,7 @@ Public Class ClassDataBase
 			DB_ExecuteSQL &= Ex.Message & vbCrLf & vbCrLf
 		End Try
 
-		If intMode = 1 Then Ole_DB_Cmd.Dispose()
+		If intMode = CONNECTED_NONTRAN Then Ole_DB_Cmd.Dispose()
 
 	End Function
 

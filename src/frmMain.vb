@@ -74,7 +74,7 @@ Public Class frmMain
         StatusBar1.Panels.Add(DateTimePanel2)
 
         'アプリケーション起動状態
-        intMode = 9
+        intMode = DISCONNECTED
         ModeChange()
         'レジストリのフィールド情報取得
         If GetReg() = -1 Then
@@ -111,7 +111,7 @@ Public Class frmMain
         Dim frmSub As New frmSub
         intSubFormCnt = intSubFormCnt + 1
         'トランザクション中はモードを変更しない
-        If intMode <> 2 Then intMode = 1
+        If intMode <> CONNECTED_TRAN Then intMode = CONNECTED_NONTRAN
         ModeChange()
         ' MdiParent is set before Show so the window opens inside the main form.
         frmSub.MdiParent = Me
@@ -167,7 +167,7 @@ Public Class frmMain
             '情報の消去
             StatusBar1.Panels.Item(0).Text = ""
             TreeView1.Nodes.Clear()
-            intMode = 9
+            intMode = DISCONNECTED
             ModeChange()
         End If
     End Sub
@@ -219,7 +219,7 @@ Public Class frmMain
             Exit Sub
         End If
         'データベースの接続状態の場合切断する
-        If intMode <> 9 Then clsDB.DB_Discconnect()
+        If intMode <> DISCONNECTED Then clsDB.DB_Discconnect()
         'レジストリ書込み
         If PutReg() = -1 Then
             '異常終了
@@ -240,24 +240,24 @@ Public Class frmMain
 
     Private Sub MenuItem31_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem31.Click
         Dim intRet As Integer
-        ' The return value is not checked, and the mode changes to 2 whatever the result.
+        ' The return value is not checked, and the mode changes to CONNECTED_TRAN whatever the result.
         intRet = clsDB.DB_Transaction("BEGINTRANS")
-        intMode = 2
+        intMode = CONNECTED_TRAN
         ModeChange()
     End Sub
 
     Private Sub MenuItem32_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem32.Click
         Dim intRet As Integer
-        ' The mode returns to 1 whatever DB_Transaction returns.
+        ' The mode returns to CONNECTED_NONTRAN whatever DB_Transaction returns.
         intRet = clsDB.DB_Transaction("COMMIT")
-        intMode = 1
+        intMode = CONNECTED_NONTRAN
         ModeChange()
     End Sub
 
     Private Sub MenuItem33_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem33.Click
         Dim intRet As Integer
         intRet = clsDB.DB_Transaction("ROLLBACK")
-        intMode = 1
+        intMode = CONNECTED_NONTRAN
         ModeChange()
     End Sub
 
@@ -353,19 +353,19 @@ Public Class frmMain
         dlgResult = frmCon.ShowDialog()
         frmCon.Dispose()
         ' Cancel only clears the status text. Any other result acts only if the connect dialog has
-        ' set intMode to 3.
+        ' set intMode to CONNECTED.
         If dlgResult = DialogResult.Cancel Then
             '情報の消去
             StatusBar1.Panels.Item(0).Text = ""
         Else
-            If intMode = 3 Then
+            If intMode = CONNECTED Then
                 Me.Text = "AssistantDB-" & clsDB.DB_File
                 StatusBar1.Panels.Item(0).Text = clsDB.DB_Source
                 TreeRefresh()
                 ' After a connect, the table tree is rebuilt and one empty query window is opened
-                ' before the mode drops to 1.
+                ' before the mode drops to CONNECTED_NONTRAN.
                 AddSubForm("")
-                intMode = 1
+                intMode = CONNECTED_NONTRAN
                 ModeChange()
             End If
         End If
@@ -416,14 +416,13 @@ Public Class frmMain
     End Sub
 
     ''' <summary>
-    ''' Mode values used in this form are 9 (not connected, set at startup and after disconnect), 1
-    ''' (connected), 2 (transaction open), 3 (the value ShowConnectDialog expects after a successful
-    ''' connect) and 4 (no query window active). Modes 1 and 3 enable the same items, and a value
-    ''' not listed leaves every item as it was.
+    ''' DISCONNECTED is set at startup and after disconnect, and CONNECTED is the value
+    ''' ShowConnectDialog expects after a successful connect. CONNECTED_NONTRAN and CONNECTED enable
+    ''' the same items, and a value not listed leaves every item as it was.
     ''' </summary>
     Private Sub ModeChange()
         Select Case intMode
-            Case 1, 3
+            Case CONNECTED_NONTRAN, CONNECTED
                 MenuItem2.Enabled = False       '接続
                 MenuItem3.Enabled = True        '切断
                 MenuItem5.Enabled = True        '新規
@@ -454,7 +453,7 @@ Public Class frmMain
                 ToolBarButton11.Enabled = True       '中止
                 ToolBarButton17.Enabled = True       '元に戻す
                 ToolBarButton18.Enabled = True       'やり直し
-            Case 2
+            Case CONNECTED_TRAN
                 MenuItem2.Enabled = False       '接続
                 MenuItem3.Enabled = True        '切断
                 MenuItem5.Enabled = True        '新規
@@ -486,7 +485,7 @@ Public Class frmMain
                 ToolBarButton17.Enabled = True       '元に戻す
                 ToolBarButton18.Enabled = True       'やり直し
 
-            Case 4
+            Case CONNECTED_SUB_NOTHING
                 MenuItem2.Enabled = False       '接続
                 MenuItem3.Enabled = True        '切断
                 MenuItem5.Enabled = True        '新規
@@ -517,7 +516,7 @@ Public Class frmMain
                 ToolBarButton11.Enabled = False     '中止
                 ToolBarButton17.Enabled = False       '元に戻す
                 ToolBarButton18.Enabled = False       'やり直し
-            Case 9      '起動時から
+            Case DISCONNECTED      '起動時から
                 MenuItem2.Enabled = True        '接続
                 MenuItem3.Enabled = False       '切断
                 MenuItem5.Enabled = False       '新規
@@ -587,12 +586,12 @@ Public Class frmMain
     End Sub
 
     ''' <summary>
-    ''' With no query window counted as active, mode 4 disables the editing and run buttons but
-    ''' keeps Disconnect and New. An open transaction keeps mode 2, so that it can still be ended.
+    ''' With no query window counted as active, CONNECTED_SUB_NOTHING disables the editing and run buttons but
+    ''' keeps Disconnect and New. An open transaction keeps CONNECTED_TRAN, so that it can still be ended.
     ''' </summary>
     Private Sub frmMain_MdiChildActivate(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.MdiChildActivate
-        If intSubFormActiveCnt = 0 And intMode <> 2 Then
-            intMode = 4
+        If intSubFormActiveCnt = 0 And intMode <> CONNECTED_TRAN Then
+            intMode = CONNECTED_SUB_NOTHING
             ModeChange()
         End If
     End Sub
