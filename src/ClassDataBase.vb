@@ -144,7 +144,7 @@ Public Class ClassDataBase
 					Ole_DB_Con.Open()
 					DB_Connect = True
 				Catch Ex As Exception
-					Dim intAns As Integer = FncShowMessage("DB_ERROR", Err.Number, Ex.Message)
+					FncShowMessage("DB_ERROR", Err.Number, Ex.Message)
 					Ole_DB_Con.Close()
 					DB_Connect = False
 				End Try
@@ -153,7 +153,7 @@ Public Class ClassDataBase
 
 			Case Else	'ERROR
 				' End stops the whole application.
-				Dim intAns As Integer = FncShowMessage("ERROR", 6, "")
+				FncShowMessage("ERROR", 6, "")
 				End
 
 		End Select

@@ -42,7 +42,7 @@ Public Class frmConnect
     Private Sub cmdConnect_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdConnect.Click
         Dim intErr As Integer = CheckInput()
         If intErr > 0 Then
-            Dim intAns As Integer = FncShowMessage("INPUT_ERROR", intErr)
+            FncShowMessage("INPUT_ERROR", intErr)
             Exit Sub
         End If
 

@@ -23,7 +23,7 @@ Public Class frmMain
         Dim retItem As Integer
 
         '名前を新しいフォームにセットする
-        Dim oNewSplash As Object = New frmSplash()
+        Dim oNewSplash As New frmSplash()
         'フォームをロードして、表示する
         oNewSplash.Show()
         'イベントの組織化
@@ -239,24 +239,21 @@ Public Class frmMain
     End Sub
 
     Private Sub MenuItem31_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem31.Click
-        Dim intRet As Integer
         ' The return value is not checked, and the mode changes to CONNECTED_TRAN whatever the result.
-        intRet = clsDB.DB_Transaction("BEGINTRANS")
+        clsDB.DB_Transaction("BEGINTRANS")
         intMode = CONNECTED_TRAN
         ModeChange()
     End Sub
 
     Private Sub MenuItem32_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem32.Click
-        Dim intRet As Integer
         ' The mode returns to CONNECTED_NONTRAN whatever DB_Transaction returns.
-        intRet = clsDB.DB_Transaction("COMMIT")
+        clsDB.DB_Transaction("COMMIT")
         intMode = CONNECTED_NONTRAN
         ModeChange()
     End Sub
 
     Private Sub MenuItem33_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem33.Click
-        Dim intRet As Integer
-        intRet = clsDB.DB_Transaction("ROLLBACK")
+        clsDB.DB_Transaction("ROLLBACK")
         intMode = CONNECTED_NONTRAN
         ModeChange()
     End Sub
@@ -304,8 +301,7 @@ Public Class frmMain
             Next nCnt
 
             'レジストリ書き込み（フォント情報）
-            Dim intRtn As Integer
-            intRtn = PutRegFont(fontFont, fontColor)
+            PutRegFont(fontFont, fontColor)
         End If
     End Sub
 
@@ -600,7 +596,6 @@ Public Class frmMain
         Dim treeview As System.Windows.Forms.TreeView = sender
         Dim LorR As String
         Dim i, num As Integer
-        Dim drEffect As DragDropEffects
         Dim set_data As String
 
         'ｸﾞﾙｰﾌﾟノード以外ドラッグデータをセット
@@ -640,7 +635,7 @@ Public Class frmMain
         ' The drag data is a comma-joined string: button ("L" or "R"), node tag, table name, then
         ' the field name or names. Dragging table Orders with fields Id and Name with the left
         ' button gives "L,TABLE,Orders,Id,Name". Dragging field Id gives "L,FIELD,Orders,Id".
-        drEffect = treeview.DoDragDrop(CType(set_data, String), DragDropEffects.All)
+        treeview.DoDragDrop(set_data, DragDropEffects.All)
 
     End Sub
 

@@ -78,9 +78,7 @@ Public Class frmSub
         If intSubFormActiveCnt > 0 Then
             If Me.MdiParent.ActiveMdiChild Is Me Then
                 Dim i As Integer
-                Dim btnM As ToolBarButton
                 i = TlbM.Buttons.IndexOf(e.Button)
-                btnM = TlbM.Buttons(i)
                 ' Button positions in TlbM map to menu handlers. Positions not listed do nothing.
                 Select Case i
                     Case 5
@@ -117,11 +115,9 @@ Public Class frmSub
             DlgRes = MessageBox.Show(Me.Text & "は変更されています。" & Chr(13) & Chr(10) & "保存してから終了しますか？", _
                                      "終了確認", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
             If DlgRes = DialogResult.Yes Then
-                Dim saveSender As Object
-                Dim saveArgs As System.EventArgs
                 ' MenuItem7_Click uses its arguments only to pass them on to MenuItem8_Click,
-                ' which ignores them, so unset values are enough here.
-                MenuItem7_Click(saveSender, saveArgs)
+                ' which ignores them, so Nothing is enough here.
+                MenuItem7_Click(Nothing, Nothing)
             End If
         End If
         intSubFormActiveCnt -= 1
@@ -347,11 +343,9 @@ Public Class frmSub
     ''' Messages keep accumulating in RichTextBox2.
     ''' </summary>
     Private Sub SQL_Go(ByVal strBuf As String, ByVal byRet As Byte)
-        Dim intTemp As Integer
         Dim strMsg As String
         Dim sr As StreamReader
         Dim strLine As String
-        Dim i As Integer
         Select Case byRet
             Case SQL_SELECT
                 Me.DataGrid1.DataBindings.Clear()
@@ -389,16 +383,10 @@ Public Class frmSub
                 CommandGo(strLine)
 
         End Select
-        If intTemp <> 0 Then
-
-        End If
     End Sub
 
 
     Private Sub frmSub_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim strTable As String
-        Dim i As Integer
-
         ' The number is one more than intSubFormCnt, which this form never changes.
         Me.Text = "(無題)-" & CStr(intSubFormCnt + 1)
         If Len(strOpenFile) > 0 Then
@@ -466,7 +454,6 @@ Public Class frmSub
 
     Private Sub RichTextBox1_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles RichTextBox1.DragDrop
         Dim fnames As Object
-        Dim i As Integer
         Dim strFile As String
         Dim ad As IDataObject
         ad = e.Data
@@ -489,8 +476,6 @@ Public Class frmSub
             End If
 
             If ad.GetDataPresent("System.String") Then
-                Dim strType As String
-
                 ' An empty string throws at Chars(0), and the catch block shows the message.
                 strItem = ad.GetData("System.String")
                 If strItem.Chars(0) = "L" Then '列

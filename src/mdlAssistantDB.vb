@@ -115,34 +115,28 @@ Module mdlAssistantDB
             If Not IsNothing(RegKey) Then 'キーの存在確認
                 Dim strFname As String = CStr(RegKey.GetValue("FONT NAME", "ＭＳ ゴシック"))
                 Dim sngFsize As Single = CSng(RegKey.GetValue("FONT SIZE", 9))
-                Dim enmStyle As System.Drawing.FontStyle = CType(0, FontStyle)
+                Dim enmStyle As System.Drawing.FontStyle = FontStyle.Regular
                 ' PutRegFont stores Booleans as the strings "True" and "False", and this
-                ' comparison converts them back. Bold is assigned rather than added because the
-                ' style starts at 0.
+                ' comparison converts them back.
                 If RegKey.GetValue("FONT BOLD", "False") = True Then
                     enmStyle = FontStyle.Bold
                 End If
                 If RegKey.GetValue("FONT ITALIC", "False") = True Then
-                    ' The style flags are distinct bits, so adding each once equals Or. For
-                    ' example, Bold+Italic+Underline is 1+2+4 = 7.
-                    enmStyle = CType(enmStyle + CInt(FontStyle.Italic), FontStyle)
+                    enmStyle = enmStyle Or FontStyle.Italic
                 End If
                 If RegKey.GetValue("FONT STRIKEOUT", "False") = True Then
-                    enmStyle = CType(enmStyle + CInt(FontStyle.Strikeout), FontStyle)
+                    enmStyle = enmStyle Or FontStyle.Strikeout
                 End If
                 If RegKey.GetValue("FONT UNDERLINE", "False") = True Then
-                    enmStyle = CType(enmStyle + CInt(FontStyle.Underline), FontStyle)
+                    enmStyle = enmStyle Or FontStyle.Underline
                 End If
-                Dim ffTemp As System.Drawing.Font = New System.Drawing.Font(strFname, sngFsize, enmStyle)
-                ff = ffTemp
-                Dim fcTemp As New System.Drawing.Color
+                ff = New System.Drawing.Font(strFname, sngFsize, enmStyle)
                 ' With no colour values stored, this yields opaque black (A=255, R=G=B=0).
-                fcTemp = Drawing.Color.FromArgb( _
+                fc = Drawing.Color.FromArgb( _
                                 CInt(RegKey.GetValue("COLOR A", 255)), _
                                 CInt(RegKey.GetValue("COLOR R", 0)), _
                                 CInt(RegKey.GetValue("COLOR G", 0)), _
                                 CInt(RegKey.GetValue("COLOR B", 0)))
-                fc = fcTemp
 
                 RegKey.Close() 'キーを閉じる
             Else
@@ -193,7 +187,6 @@ Module mdlAssistantDB
             Optional ByVal strErrMsg As String = "") As Integer
 
         Dim msgTittle As String             'メッセージタイトル
-        Dim msgTittle2 As String            'パラメータメッセージタイトル
         Dim msgString As String             'メッセージ内容
         Dim msgButtons As MessageBoxButtons 'ボタン　アイコン指定定数
         Dim msgIcon As MessageBoxIcon       'アイコン指定定数
