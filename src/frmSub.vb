@@ -112,7 +112,7 @@ Public Class frmSub
         If intUpDate_flg = UPDATE_FLAG Then
             Dim DlgRes As DialogResult
             ' The choice is only Yes or No. No discards the edits, and the form closes either way.
-            DlgRes = MessageBox.Show(Me.Text & "は変更されています。" & Chr(13) & Chr(10) & "保存してから終了しますか？", _
+            DlgRes = MessageBox.Show(Me.Text & "は変更されています。" & vbCrLf & "保存してから終了しますか？", _
                                      "終了確認", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
             If DlgRes = DialogResult.Yes Then
                 ' MenuItem7_Click uses its arguments only to pass them on to MenuItem8_Click,
@@ -135,7 +135,7 @@ Public Class frmSub
         If InStr(Me.Text, "無題") = 0 Or Len(Me.RichTextBox1.Text) > 0 Then
             Dim DlgRes As DialogResult
 
-            DlgRes = MessageBox.Show(Me.Text & "は破棄されます。" & Chr(13) & "よろしいですか？", _
+            DlgRes = MessageBox.Show(Me.Text & "は破棄されます。" & vbCr & "よろしいですか？", _
                   "確認", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
             If DlgRes = DialogResult.No Then
                 Exit Sub
@@ -302,7 +302,7 @@ Public Class frmSub
             ' The body runs at least once, so even empty text reaches SQL_Go one time.
             Do
                 If Me.bStop Then
-                    RichTextBox2.Text = RichTextBox2.Text & "中止しました。" & Chr(13) & Chr(10)
+                    RichTextBox2.Text = RichTextBox2.Text & "中止しました。" & vbCrLf
                     Exit Do
                 End If
 
@@ -322,8 +322,8 @@ Public Class frmSub
             End Select
         Catch Ex As Exception
 
-            strMsg = "ﾃﾞｰﾀﾍﾞｰｽ処理中にｴﾗｰが発生しました。(" & Err.Number & ")" & Chr(13) & Chr(10)
-            strMsg += Ex.Message & Chr(13) & Chr(10) & Chr(13) & Chr(10)
+            strMsg = "ﾃﾞｰﾀﾍﾞｰｽ処理中にｴﾗｰが発生しました。(" & Err.Number & ")" & vbCrLf
+            strMsg += Ex.Message & vbCrLf & vbCrLf
             RichTextBox2.Text = RichTextBox2.Text & strMsg
             RichTextBox1.Dock = System.Windows.Forms.DockStyle.Top
             Me.Splitter1.Dock = System.Windows.Forms.DockStyle.Top
@@ -352,7 +352,7 @@ Public Class frmSub
                 Me.DataGrid1.DataSource = clsDB.DB_GetDataSet(strBuf).Tables(0)
                 ' The row count is taken from the binding manager of the new source. For example,
                 ' with 12 rows the message starts with "12".
-                strMsg = Format(Me.DataGrid1.BindingContext(Me.DataGrid1.DataSource, Me.DataGrid1.DataMember).Count) & "レコードを検索しました。" & Chr(13) & Chr(10) & Chr(13) & Chr(10)
+                strMsg = Format(Me.DataGrid1.BindingContext(Me.DataGrid1.DataSource, Me.DataGrid1.DataMember).Count) & "レコードを検索しました。" & vbCrLf & vbCrLf
                 RichTextBox2.Text = RichTextBox2.Text & strMsg
                 RichTextBox1.Dock = System.Windows.Forms.DockStyle.Top
                 Me.Splitter1.Dock = System.Windows.Forms.DockStyle.Top
@@ -516,10 +516,10 @@ Public Class frmSub
         Dim Buf As String = ""
         Dim temp() As String
 
-        temp = Split(strPara, Chr(10))
+        temp = Split(strPara, vbLf)
         For i = 0 To temp.Length - 1
             If Microsoft.VisualBasic.Left(temp(i), 2) <> "--" Then
-                Buf = Buf & temp(i) & Chr(10)
+                Buf = Buf & temp(i) & vbLf
             End If
         Next
 
