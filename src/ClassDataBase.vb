@@ -160,7 +160,7 @@ Public Class ClassDataBase
 
 	End Function
 
-	Public Function DB_Discconnect() As Integer
+	Public Function DB_Disconnect() As Integer
 		Ole_DB_Con.Close()
 	End Function
 
@@ -233,13 +233,13 @@ Public Class ClassDataBase
 		End If
 
 		Try
-			Dim intEfectedRow As Integer = Ole_DB_Cmd.ExecuteNonQuery
+			Dim intAffectedRow As Integer = Ole_DB_Cmd.ExecuteNonQuery
 			' Statements that affect no rows, such as DDL, get a plain success message instead of
 			' a count.
-			If intEfectedRow = 0 Then
+			If intAffectedRow = 0 Then
 				DB_ExecuteSQL = "SQL文を正常に処理しました。" & vbCrLf & vbCrLf
 			Else
-				DB_ExecuteSQL = Format(intEfectedRow, "") & "件を正常に処理しました。" & vbCrLf & vbCrLf
+				DB_ExecuteSQL = Format(intAffectedRow, "") & "件を正常に処理しました。" & vbCrLf & vbCrLf
 			End If
 		Catch Ex As Exception
 			' Errors come back as message text rather than being thrown.

@@ -163,7 +163,7 @@ Public Class frmMain
         If intSubFormActiveCnt = 0 Then     'サブフォームがすべて閉じられた時
             Me.Text = "AssistantDB"
             'データベース切断
-            clsDB.DB_Discconnect()
+            clsDB.DB_Disconnect()
             '情報の消去
             StatusBar1.Panels.Item(0).Text = ""
             TreeView1.Nodes.Clear()
@@ -219,7 +219,7 @@ Public Class frmMain
             Exit Sub
         End If
         'データベースの接続状態の場合切断する
-        If intMode <> DISCONNECTED Then clsDB.DB_Discconnect()
+        If intMode <> DISCONNECTED Then clsDB.DB_Disconnect()
         'レジストリ書込み
         If PutReg() = -1 Then
             '異常終了
@@ -315,8 +315,8 @@ Public Class frmMain
     End Sub
 
     Private Sub MenuItem38_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem38.Click
-        Dim frmPrp As New VerInfoDialog
-        frmPrp.ShowDialog()
+        Dim frmVer As New VerInfoDialog
+        frmVer.ShowDialog()
     End Sub
 
     ''' <summary>
@@ -652,7 +652,7 @@ Public Class frmMain
     Private Sub SyntaxTreeRefresh()
         Dim item As String
         Dim div As Integer = 0
-        Dim str As System.IO.StreamReader
+        Dim sr As System.IO.StreamReader
         Dim node1, node2, node3 As TreeNode
 
         ' Any exception, such as a missing .dat file, stops the loading of every file after it.
@@ -677,10 +677,10 @@ Public Class frmMain
 
                 ' The first two files go under the "SQL構文" root. function.dat and type.dat each
                 ' get their own root node.
-                str = New System.IO.StreamReader(Application.StartupPath & "\define.dat", System.Text.Encoding.GetEncoding(932))
+                sr = New System.IO.StreamReader(Application.StartupPath & "\define.dat", System.Text.Encoding.GetEncoding(932))
                 div = 0
-                While str.Peek() <> -1
-                    item = str.ReadLine()
+                While sr.Peek() <> -1
+                    item = sr.ReadLine()
                     If item = "#####" Then
                         div = 1
                     ElseIf item = "*****" Then
@@ -705,7 +705,7 @@ Public Class frmMain
                         div = 0
                     End If
                 End While
-                str.Close()
+                sr.Close()
 
                 '＊＊＊＊＊データ操作
                 node2 = .Nodes.Add("データ操作")
@@ -713,10 +713,10 @@ Public Class frmMain
                 node2.SelectedImageIndex = 1
                 node2.Tag = "データ操作"
 
-                str = New System.IO.StreamReader(Application.StartupPath & "\operation.dat", System.Text.Encoding.GetEncoding(932))
+                sr = New System.IO.StreamReader(Application.StartupPath & "\operation.dat", System.Text.Encoding.GetEncoding(932))
                 div = 0
-                While str.Peek() <> -1
-                    item = str.ReadLine()
+                While sr.Peek() <> -1
+                    item = sr.ReadLine()
                     If item = "#####" Then
                         div = 1
                     ElseIf item = "*****" Then
@@ -735,7 +735,7 @@ Public Class frmMain
                         div = 0
                     End If
                 End While
-                str.Close()
+                sr.Close()
 
             End With
 
@@ -746,10 +746,10 @@ Public Class frmMain
                 node1.SelectedImageIndex = 1
                 node1.Tag = "集計関数"
 
-                str = New System.IO.StreamReader(Application.StartupPath & "\function.dat", System.Text.Encoding.GetEncoding(932))
+                sr = New System.IO.StreamReader(Application.StartupPath & "\function.dat", System.Text.Encoding.GetEncoding(932))
                 div = 0
-                While str.Peek() <> -1
-                    item = str.ReadLine()
+                While sr.Peek() <> -1
+                    item = sr.ReadLine()
                     If item = "#####" Then
                         div = 1
                     ElseIf item = "*****" Then
@@ -768,7 +768,7 @@ Public Class frmMain
                         div = 0
                     End If
                 End While
-                str.Close()
+                sr.Close()
             End With
 
 
@@ -779,10 +779,10 @@ Public Class frmMain
                 node1.SelectedImageIndex = 1
                 node1.Tag = "SQLデータ型"
 
-                str = New System.IO.StreamReader(Application.StartupPath & "\type.dat", System.Text.Encoding.GetEncoding(932))
+                sr = New System.IO.StreamReader(Application.StartupPath & "\type.dat", System.Text.Encoding.GetEncoding(932))
                 div = 0
-                While str.Peek() <> -1
-                    item = str.ReadLine()
+                While sr.Peek() <> -1
+                    item = sr.ReadLine()
                     If item = "#####" Then
                         div = 1
                     ElseIf item = "*****" Then
@@ -801,12 +801,12 @@ Public Class frmMain
                         div = 0
                     End If
                 End While
-                str.Close()
+                sr.Close()
 
             End With
         Catch ex As Exception
         Finally
-            If Not IsNothing(str) Then str.Close()
+            If Not IsNothing(sr) Then sr.Close()
         End Try
 
     End Sub

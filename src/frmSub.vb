@@ -514,12 +514,12 @@ Public Class frmSub
         Dim i As Integer
         Dim intPos1, intPos2 As Integer
         Dim Buf As String = ""
-        Dim temp() As String
+        Dim strLines() As String
 
-        temp = Split(strPara, vbLf)
-        For i = 0 To temp.Length - 1
-            If Microsoft.VisualBasic.Left(temp(i), 2) <> "--" Then
-                Buf = Buf & temp(i) & vbLf
+        strLines = Split(strPara, vbLf)
+        For i = 0 To strLines.Length - 1
+            If Microsoft.VisualBasic.Left(strLines(i), 2) <> "--" Then
+                Buf = Buf & strLines(i) & vbLf
             End If
         Next
 
@@ -613,7 +613,7 @@ Public Class frmSub
         lstCol = itm.Split(",")
         Dim i As Integer
         Dim strSQL As String
-        Dim strVer As String
+        Dim strValues As String
         Select Case strType
             Case "SELECT"
                 strSQL = "SELECT [" & lstCol(2) & "].[" & lstCol(3) & "]"
@@ -627,12 +627,12 @@ Public Class frmSub
                 strSQL = "UPDATE [" & lstCol(2) & "] SET [" & lstCol(2) & "].[" & lstCol(3) & "] WHERE ?;"
             Case "INSERT"
                 strSQL = "INSERT INTO [" & lstCol(2) & "] ([" & lstCol(2) & "].[" & lstCol(3) & "]"
-                strVer = ") VALUES (?"
+                strValues = ") VALUES (?"
                 For i = 4 To lstCol.GetUpperBound(0)
                     strSQL = strSQL & ",[" & lstCol(2) & "].[" & lstCol(i) & "]"
-                    strVer = strVer & ",?"
+                    strValues = strValues & ",?"
                 Next
-                strSQL = strSQL & strVer & ");"
+                strSQL = strSQL & strValues & ");"
             Case "NAME"
                 ' A table item needs at least three fields, and every other use needs at least
                 ' four.

@@ -186,7 +186,7 @@ Module mdlAssistantDB
             Optional ByVal intErrNo As Integer = 0, _
             Optional ByVal strErrMsg As String = "") As Integer
 
-        Dim msgTittle As String             'メッセージタイトル
+        Dim msgTitle As String              'メッセージタイトル
         Dim msgString As String             'メッセージ内容
         Dim msgButtons As MessageBoxButtons 'ボタン　アイコン指定定数
         Dim msgIcon As MessageBoxIcon       'アイコン指定定数
@@ -196,24 +196,24 @@ Module mdlAssistantDB
         ' "DBｱｸｾｽｴﾗｰ 3".
         Select Case strTyp
             Case "ERROR"
-                msgTittle = arrErrMsg(intErrNo, 0)
+                msgTitle = arrErrMsg(intErrNo, 0)
                 msgString = arrErrMsg(intErrNo, 1)
                 msgButtons = MessageBoxButtons.OK
                 msgIcon = MessageBoxIcon.Error
             Case "INPUT_ERROR"
-                msgTittle = arrErrMsg(intErrNo, 0)
+                msgTitle = arrErrMsg(intErrNo, 0)
                 msgString = arrErrMsg(intErrNo, 1)
                 msgButtons = MessageBoxButtons.OK
                 msgIcon = MessageBoxIcon.Error
             Case "DB_ERROR"
-                msgTittle = "DBｱｸｾｽｴﾗｰ " & intErrNo
+                msgTitle = "DBｱｸｾｽｴﾗｰ " & intErrNo
                 msgString = strErrMsg
                 msgButtons = MessageBoxButtons.OK
                 msgIcon = MessageBoxIcon.Error
         End Select
         ' Returns the DialogResult as an Integer. With only an OK button, this is DialogResult.OK
         ' (1).
-        FncShowMessage = MessageBox.Show(msgString, msgTittle, msgButtons, msgIcon)
+        FncShowMessage = MessageBox.Show(msgString, msgTitle, msgButtons, msgIcon)
 
     End Function
 

@@ -11,7 +11,7 @@ Public Class DatabaseTests
     Private ReadOnly dbFile As String = IO.Path.GetTempFileName()
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        If intMode <> DISCONNECTED Then clsDB.DB_Discconnect()
+        If intMode <> DISCONNECTED Then clsDB.DB_Disconnect()
         main.Dispose()
         IO.File.Delete(dbFile)
     End Sub
