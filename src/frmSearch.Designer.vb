@@ -13,7 +13,7 @@ Partial Class frmSearch
     Public WithEvents Frame1 As System.Windows.Forms.GroupBox
     Public WithEvents optDown As System.Windows.Forms.RadioButton
     Public WithEvents optUp As System.Windows.Forms.RadioButton
-    Public WithEvents chkWide As System.Windows.Forms.CheckBox
+    Public WithEvents chkMatchCase As System.Windows.Forms.CheckBox
     Public WithEvents cmdCancel As System.Windows.Forms.Button
     Public WithEvents cboString As System.Windows.Forms.ComboBox
     Public WithEvents Label1 As System.Windows.Forms.Label
@@ -29,7 +29,7 @@ Partial Class frmSearch
         Me.Frame1 = New System.Windows.Forms.GroupBox
         Me.optDown = New System.Windows.Forms.RadioButton
         Me.optUp = New System.Windows.Forms.RadioButton
-        Me.chkWide = New System.Windows.Forms.CheckBox
+        Me.chkMatchCase = New System.Windows.Forms.CheckBox
         Me.cmdCancel = New System.Windows.Forms.Button
         Me.cmdSearch = New System.Windows.Forms.Button
         Me.cboString = New System.Windows.Forms.ComboBox
@@ -77,17 +77,17 @@ Partial Class frmSearch
         Me.optUp.TabStop = True
         Me.optUp.Text = "上方向"
         '
-        'chkWide
+        'chkMatchCase
         '
-        Me.chkWide.BackColor = System.Drawing.SystemColors.Control
-        Me.chkWide.Cursor = System.Windows.Forms.Cursors.Default
-        Me.chkWide.ForeColor = System.Drawing.SystemColors.ControlText
-        Me.chkWide.Location = New System.Drawing.Point(16, 48)
-        Me.chkWide.Name = "chkWide"
-        Me.chkWide.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.chkWide.Size = New System.Drawing.Size(177, 23)
-        Me.chkWide.TabIndex = 2
-        Me.chkWide.Text = "大文字と小文字を区別する"
+        Me.chkMatchCase.BackColor = System.Drawing.SystemColors.Control
+        Me.chkMatchCase.Cursor = System.Windows.Forms.Cursors.Default
+        Me.chkMatchCase.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.chkMatchCase.Location = New System.Drawing.Point(16, 48)
+        Me.chkMatchCase.Name = "chkMatchCase"
+        Me.chkMatchCase.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.chkMatchCase.Size = New System.Drawing.Size(177, 23)
+        Me.chkMatchCase.TabIndex = 2
+        Me.chkMatchCase.Text = "大文字と小文字を区別する"
         '
         'cmdCancel
         '
@@ -144,7 +144,7 @@ Partial Class frmSearch
         Me.ClientSize = New System.Drawing.Size(472, 126)
         Me.ControlBox = False
         Me.Controls.Add(Me.Frame1)
-        Me.Controls.Add(Me.chkWide)
+        Me.Controls.Add(Me.chkMatchCase)
         Me.Controls.Add(Me.cmdCancel)
         Me.Controls.Add(Me.cmdSearch)
         Me.Controls.Add(Me.cboString)

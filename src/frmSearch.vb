@@ -29,8 +29,8 @@ Public Class frmSearch
     Private Sub cmdSearch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSearch.Click
         Dim nRet As Integer
 
-        ' Case is matched only when chkWide is checked.
-        Dim cmpMethod As CompareMethod = IIf(chkWide.Checked, CompareMethod.Binary, CompareMethod.Text)
+        ' Case is matched only when chkMatchCase is checked.
+        Dim cmpMethod As CompareMethod = IIf(chkMatchCase.Checked, CompareMethod.Binary, CompareMethod.Text)
         ' InStr counts from 1 and starts just past the current selection: start 4 and length 3
         ' search from character 8. Upward, InStrRev takes the last match that ends before the
         ' selection, and there is none before the first character.

@@ -121,7 +121,7 @@ Public Class QueryWindowTests
             Next
             ' Upward, matching case: back past "ABC" to the first "abc", and no further.
             search.optUp.Checked = True
-            search.chkWide.Checked = True
+            search.chkMatchCase.Checked = True
             For Each expected In {0, 0}
                 search.cmdSearch.PerformClick()
                 Assert.Equal({expected, 3}, {query.RichTextBox1.SelectionStart, query.RichTextBox1.SelectionLength})
