@@ -239,7 +239,8 @@ Public Class frmMain
     End Sub
 
     Private Sub MenuItem31_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem31.Click
-        ' The return value is not checked, and the mode changes to CONNECTED_TRAN whatever the result.
+        ' The return value is not checked, and the mode changes to CONNECTED_TRAN whatever the
+        ' result.
         clsDB.DB_Transaction("BEGINTRANS")
         intMode = CONNECTED_TRAN
         ModeChange()
@@ -582,8 +583,9 @@ Public Class frmMain
     End Sub
 
     ''' <summary>
-    ''' With no query window counted as active, CONNECTED_SUB_NOTHING disables the editing and run buttons but
-    ''' keeps Disconnect and New. An open transaction keeps CONNECTED_TRAN, so that it can still be ended.
+    ''' With no query window counted as active, CONNECTED_SUB_NOTHING disables the editing and run
+    ''' buttons but keeps Disconnect and New. An open transaction keeps CONNECTED_TRAN, so that it
+    ''' can still be ended.
     ''' </summary>
     Private Sub frmMain_MdiChildActivate(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.MdiChildActivate
         If intSubFormActiveCnt = 0 And intMode <> CONNECTED_TRAN Then
